@@ -1,3 +1,6 @@
+''' <summary>
+''' Drawing window; Module1 writes its picture box and counters directly.
+''' </summary>
 Public Class Form2
     Private Sub PictureBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox1.Click
 
