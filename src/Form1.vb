@@ -232,7 +232,7 @@ Public Class Form1
         End Sub
 
         Private Sub Tmethode_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Tmethode.TextChanged
-
+            initc = 1
         End Sub
         Private Sub TMinit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TMinit.Click
             ' Any text other than "Yes" toggles to "Yes".

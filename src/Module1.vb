@@ -16,7 +16,7 @@ Module Module1
     ''' <summary>
     ''' vvr, dist and faa are indexed by ring, so at most 50 rings fit.
     ''' </summary>
-    Public maxcoef, vvr(50), dist(50), dt, dmax, height1
+    Public maxcoef = 0, vvr(50), dist(50), dt, dmax, height1
     Public mulx, nring, istart, h, sdt, isun, msun
     Public centerx, centery
     Public kax0(1000), kay0(1000), kbx0(1000), kby0(1000)
