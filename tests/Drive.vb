@@ -76,7 +76,7 @@ Module Drive
 
     ''' <summary>Column col of Form3's row i, split on spaces.</summary>
     Function Cell(i As Integer, col As Integer) As String
-        Return F3.Controls("T" & i).Text.Split({" "c}, StringSplitOptions.RemoveEmptyEntries)(col)
+        Return Row(i).Split({" "c}, StringSplitOptions.RemoveEmptyEntries)(col)
     End Function
     Function Row(i As Integer) As String
         Return F3.Controls("T" & i).Text
