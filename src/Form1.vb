@@ -176,11 +176,11 @@ Public Class Form1
 
     Private Sub TBH_TextClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TBH.Click
             ' An empty box becomes "0", and a zero value becomes 1. Any other number is left
-            ' unchanged.
+            ' unchanged; text that is no number reads as 0, as Main reads it.
             If TBH.Text = "" Then
                 TBH.Text = "0"
             Else
-                If CDbl(TBH.Text) = 0 Then TBH.Text = 1
+                If Val(TBH.Text) = 0 Then TBH.Text = 1
                 initc = 1
             End If
         End Sub

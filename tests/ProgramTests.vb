@@ -62,6 +62,9 @@ Public Class ProgramTests
         Assert.Equal("0", F1.TBH.Text)
         Click(F1.TBH)
         Assert.Equal("1", F1.TBH.Text)
+        F1.TBH.Text = "x"
+        Click(F1.TBH)
+        Assert.Equal("1", F1.TBH.Text)
     End Sub
 
     ''' <summary>Before any Start has solved equations, as in a new program.</summary>
