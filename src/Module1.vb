@@ -224,8 +224,8 @@ LOOP1:
         curve = 2
         If nring > 1 Then
             prompt = "Galaxy rotation curve 1 to 6"
-            ' Compared as a number without Val; values outside 1 to 6 keep curve 2.
-            curvein = Form1.Tcurve.Text
+            ' Empty text, text that is no number and values outside 1 to 6 keep curve 2.
+            curvein = Val(Form1.Tcurve.Text)
             If curvein >= 1 And curvein <= 6 Then
                 curve = curvein
             End If

@@ -218,6 +218,9 @@ Public Class ProgramTests
         Show("Tnring", "60", "Tnstar", "2", "Tv", "-500", "Tcurve", "0")
         StartUntil("Perform Simulation ?")
         Assert.Equal({" 50", " 2", " 100", "-400", " 2"}, {F1.Tnring.Text, F1.Tnstar.Text, F1.Ttotstar.Text, F1.Tv.Text, F1.Tcurve.Text})
+        Show("Tcurve", "x")
+        StartUntil("Perform Simulation ?")
+        Assert.Equal(" 2", F1.Tcurve.Text)
     End Sub
 
     <Fact>
