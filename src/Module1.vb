@@ -572,8 +572,9 @@ LOOP1:
                     acc = -Math.Sqrt(bh * G * monda0 / (dist(iring) * dist(iring)))
                     sumx = sumx + acc
                     ' Ratio of obtained to target inward pull; sumx is negative when the pull
-                    ' points inward. After the clamps below it always lies between 0.5 and 3.
-                    correct1 = -sumx / temp
+                    ' points inward. A target of 0 (curve 6) leaves the mass as it is. After the
+                    ' clamps below it always lies between 0.5 and 3.
+                    If temp <> 0 Then correct1 = -sumx / temp Else correct1 = 1
                     If correct1 > 3 Then correct1 = 3
                     If correct1 < -1 Then correct1 = -1
                     If correct1 < 0.5 Then correct1 = 0.5

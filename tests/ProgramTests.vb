@@ -107,6 +107,11 @@ Public Class ProgramTests
         Assert.InRange(CDbl(F1.Terror.Text), 0, 0.1)
         Assert.Equal("200.0", Cell(2, 1))
         Assert.InRange(CDbl(Cell(2, 2)), 199.9, 200.1)
+        ' Curve 6 has no target speeds: its masses stand and only the speeds are derived.
+        Show("Tcurve", "6")
+        Click(F1.TMOND)
+        StartUntil("Perform Simulation ?")
+        Assert.Equal(Int(500000000 * Math.Exp(-2) * 10), CDbl(Cell(3, 3)))
     End Sub
 
     <Fact>
