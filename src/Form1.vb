@@ -42,7 +42,7 @@ Public Class Form1
         QBcolor(11) = Color.LightCyan
         QBcolor(12) = Color.Red
         QBcolor(13) = Color.Magenta
-        QBcolor(14) = Color.LightYellow
+        QBcolor(14) = Color.Yellow
         QBcolor(15) = Color.White
         ' Three input columns at x = 60, 152 and 244 (60 + 92 + 92). Rows start at y = 90 and step
         ' 34, so they fall at 90, 124, 158, 192 and 226.

@@ -780,10 +780,10 @@ LOOP1:
                     jstar = (iring - 1) * nstar + istar
                     m(jstar) = mm(iring)
                     ' Adding 90 degrees makes each start velocity perpendicular to the radius,
-                    ' turning counterclockwise as drawn.
+                    ' turning counterclockwise as drawn; cur = -1 (a negative v) turns it clockwise.
                     alpha = (istar - 1) * pi * 2 / nstar + pi / 2
-                    vxs = vv(iring) * Math.Cos(alpha)
-                    vys = vv(iring) * Math.Sin(alpha)
+                    vxs = cur * vv(iring) * Math.Cos(alpha)
+                    vys = cur * vv(iring) * Math.Sin(alpha)
                     If Math.Abs(vxs) < 1.0E-15 Then vxs = 0
                     If Math.Abs(vys) < 1.0E-15 Then vys = 0
                     vx0(jstar) = vxs
