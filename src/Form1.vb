@@ -171,118 +171,118 @@ Public Class Form1
     End Sub
 
     Private Sub TBH_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TBH.TextChanged
-            initc = 1
+        initc = 1
     End Sub
 
     Private Sub TBH_TextClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TBH.Click
-            ' An empty box becomes "0", and a zero value becomes 1. Any other number is left
-            ' unchanged; text that is no number reads as 0, as Main reads it.
-            If TBH.Text = "" Then
-                TBH.Text = "0"
-            Else
-                If Val(TBH.Text) = 0 Then TBH.Text = 1
-                initc = 1
-            End If
-        End Sub
-
-        Private Sub Tcurve_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Tcurve.Click
-            Dim vac As Object
-            vac = Val(Tcurve.Text)
+        ' An empty box becomes "0", and a zero value becomes 1. Any other number is left
+        ' unchanged; text that is no number reads as 0, as Main reads it.
+        If TBH.Text = "" Then
+            TBH.Text = "0"
+        Else
+            If Val(TBH.Text) = 0 Then TBH.Text = 1
             initc = 1
-        End Sub
+        End If
+    End Sub
 
-        Private Sub Tcurve_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Tcurve.TextChanged
+    Private Sub Tcurve_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Tcurve.Click
+        Dim vac As Object
+        vac = Val(Tcurve.Text)
+        initc = 1
+    End Sub
 
-            ' Val gives 0 for empty or non-numeric text, so such text changes nothing and does not
-            ' set initc.
-            If Val(Tcurve.Text) > 0 Then
-                ' Writing Text raises this handler again, and the second pass sees 6.
-                If Val(Tcurve.Text) > 6 Then Tcurve.Text = 6
-                ' Curve types 4 and 6 need an extra constant. Choosing either type resets that
-                ' constant to its default of 0.1 or 3, replacing any earlier entry.
-                If Val(Tcurve.Text) = 4 Or Val(Tcurve.Text) = 6 Then
-                    TC4.Visible = True
-                    LC4.Visible = True
-                    If Val(Tcurve.Text) = 4 Then
-                        LC4.Text = "C4 con"
-                        TC4.Text = "0.1"
-                    End If
-                    If Val(Tcurve.Text) = 6 Then
-                        LC4.Text = "C6 con"
-                        TC4.Text = "3"
-                    End If
-                Else
-                    TC4.Visible = False
-                    LC4.Visible = False
+    Private Sub Tcurve_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Tcurve.TextChanged
+
+        ' Val gives 0 for empty or non-numeric text, so such text changes nothing and does not
+        ' set initc.
+        If Val(Tcurve.Text) > 0 Then
+            ' Writing Text raises this handler again, and the second pass sees 6.
+            If Val(Tcurve.Text) > 6 Then Tcurve.Text = 6
+            ' Curve types 4 and 6 need an extra constant. Choosing either type resets that
+            ' constant to its default of 0.1 or 3, replacing any earlier entry.
+            If Val(Tcurve.Text) = 4 Or Val(Tcurve.Text) = 6 Then
+                TC4.Visible = True
+                LC4.Visible = True
+                If Val(Tcurve.Text) = 4 Then
+                    LC4.Text = "C4 con"
+                    TC4.Text = "0.1"
                 End If
-                initc = 1
-            End If
-
-        End Sub
-
-        Private Sub TEdisk_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TEdisk.TextChanged
-            ' Caps the disk extent at 10. Writing Text re-enters this handler, and the second pass
-            ' sees 10.
-            If Val(TEdisk.Text) > 10 Then TEdisk.Text = 10
-            initc = 1
-        End Sub
-
-        Private Sub TLoop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TLoop.Click
-            initc = 1
-        End Sub
-
-        Private Sub Tmethode_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Tmethode.TextChanged
-            initc = 1
-        End Sub
-        Private Sub TMinit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TMinit.Click
-            ' Any text other than "Yes" toggles to "Yes".
-            If TMinit.Text = "Yes" Then
-                TMinit.Text = "No"
+                If Val(Tcurve.Text) = 6 Then
+                    LC4.Text = "C6 con"
+                    TC4.Text = "3"
+                End If
             Else
-                TMinit.Text = "Yes"
+                TC4.Visible = False
+                LC4.Visible = False
             End If
             initc = 1
-        End Sub
-        Private Sub TMOND_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TMOND.Click
-            ' Any text other than "On" is treated as Off, so a click turns MOND on.
-            If TMOND.Text = "On" Then
-                TMOND.Text = "Off"
-                La0.Visible = False
-                Ta0.Visible = False
-                LMinit.Visible = False
-                TMinit.Visible = False
-                Lloop.Visible = False
-                TLoop.Visible = False
-                Lerror.Visible = False
-                Terror.Visible = False
-            Else
-                TMOND.Text = "On"
-                La0.Visible = True
-                Ta0.Visible = True
-                LMinit.Visible = True
-                TMinit.Visible = True
-                Lloop.Visible = True
-                TLoop.Visible = True
-                Lerror.Visible = True
-                Terror.Visible = True
-            End If
-            initc = 1
-        End Sub
+        End If
 
-        Private Sub Tnstar_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Tnstar.TextChanged
-            initc = 1
-        End Sub
+    End Sub
 
-        Private Sub Tnstep_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Tnstep.TextChanged
-            initc = 1
-        End Sub
+    Private Sub TEdisk_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TEdisk.TextChanged
+        ' Caps the disk extent at 10. Writing Text re-enters this handler, and the second pass
+        ' sees 10.
+        If Val(TEdisk.Text) > 10 Then TEdisk.Text = 10
+        initc = 1
+    End Sub
 
-        Private Sub Tv_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Tv.TextChanged
-            initc = 1
-        End Sub
+    Private Sub TLoop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TLoop.Click
+        initc = 1
+    End Sub
 
-        Private Sub TC4_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TC4.TextChanged
-            initc = 1
-        End Sub
+    Private Sub Tmethode_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Tmethode.TextChanged
+        initc = 1
+    End Sub
+    Private Sub TMinit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TMinit.Click
+        ' Any text other than "Yes" toggles to "Yes".
+        If TMinit.Text = "Yes" Then
+            TMinit.Text = "No"
+        Else
+            TMinit.Text = "Yes"
+        End If
+        initc = 1
+    End Sub
+    Private Sub TMOND_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TMOND.Click
+        ' Any text other than "On" is treated as Off, so a click turns MOND on.
+        If TMOND.Text = "On" Then
+            TMOND.Text = "Off"
+            La0.Visible = False
+            Ta0.Visible = False
+            LMinit.Visible = False
+            TMinit.Visible = False
+            Lloop.Visible = False
+            TLoop.Visible = False
+            Lerror.Visible = False
+            Terror.Visible = False
+        Else
+            TMOND.Text = "On"
+            La0.Visible = True
+            Ta0.Visible = True
+            LMinit.Visible = True
+            TMinit.Visible = True
+            Lloop.Visible = True
+            TLoop.Visible = True
+            Lerror.Visible = True
+            Terror.Visible = True
+        End If
+        initc = 1
+    End Sub
+
+    Private Sub Tnstar_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Tnstar.TextChanged
+        initc = 1
+    End Sub
+
+    Private Sub Tnstep_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Tnstep.TextChanged
+        initc = 1
+    End Sub
+
+    Private Sub Tv_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Tv.TextChanged
+        initc = 1
+    End Sub
+
+    Private Sub TC4_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TC4.TextChanged
+        initc = 1
+    End Sub
 
 End Class
