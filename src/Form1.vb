@@ -132,7 +132,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Command_Start.Click
+    Private Sub Command_Start_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Command_Start.Click
         ' The button caption is the command value stored in INKEY. Hiding Start while showing End
         ' keeps Main from being entered twice.
         INKEY = Command_Start.Text
@@ -174,7 +174,7 @@ Public Class Form1
         initc = 1
     End Sub
 
-    Private Sub TBH_TextClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TBH.Click
+    Private Sub TBH_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TBH.Click
         ' An empty box becomes "0", and a zero value becomes 1. Any other number is left
         ' unchanged; text that is no number reads as 0, as Main reads it.
         If TBH.Text = "" Then
