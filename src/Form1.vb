@@ -186,8 +186,6 @@ Public Class Form1
     End Sub
 
     Private Sub Tcurve_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Tcurve.Click
-        Dim vac As Object
-        vac = Val(Tcurve.Text)
         initc = 1
     End Sub
 

@@ -62,12 +62,11 @@ Module Module1
         ' The trailing As applies to every name in the list, so all of these are Double. The three
         ' Dim lists above have no As and hold Object.
         Dim acc, alphaj, alphai, acen, j0, correct1, correct2, ax0, ay0, rsun As Double
-        Dim s1, s2, error1, error0, error3, sumx, sumy, clight, bh, bh0, bh1, pi, rad2 As Double
+        Dim s1, s2, error1, error0, error3, sumx, sumy, bh, bh0, bh1, pi As Double
         Dim dist2, distance, sumax, sumay, vrel, strx, rrel, stry, lyear, mstart As Double
         Dim bol, bolin, initc0, nstepin, trailing, istar, jterm, bhin, methode, methin As Integer
-        Dim jstar, j1, maxmul, j2, nstep, counstar, nringin, nstarin, nextc, cur As Integer
+        Dim jstar, j1, j2, nstep, counstar, nringin, nstarin, nextc, cur As Integer
         Dim dmaxly, r0 As Long
-        Dim ddmax As Single
         Dim mess, text1, mess2, valstr, mess4, mess5, prompt As String
 
         trace = 0
@@ -80,18 +79,15 @@ Module Module1
         'main loop
 
 LOOP1:
-        monda0 = 8.0E-13
         ' Default a0 in km/s^2; the input field can replace it.
         monda0 = 1.2E-13
         r0 = 25000 : rsun = r0 * lightyear1
         ' Radius of the standard disc, 60000 ly; it is scaled by the extended-disc factor below.
         dmaxly = 60000 : dmax = dmaxly * lightyear1
         G = 6.67E-20
-        clight = 2.2E+41
         msun = 2.0E+30
         lyear = 31557600.0
         initc = 0
-        ddmax = 55
         pi = Math.Atan(1) * 4
 
         height1 = Form2.PictureBox1.Height     'height of picture box2
@@ -274,7 +270,6 @@ LOOP1:
             loopin = Val(Form1.TLoop.Text)
         End If
 
-        rad2 = Int(250 / nring)
         dist(0) = 0
         x0(0) = 0 : y0(0) = 0     ' initial sun star
         m(0) = bh                    ' initial black hole mass
@@ -345,7 +340,6 @@ LOOP1:
                 Next iring
             Case 4
                 For iring = 1 To nring
-                    maxmul = nring * bol
                     rrel = iring * bol / nring
                     vvr(iring) = 1 * result - result * Math.Exp(-rrel * 7)
                     ' trailing is Integer, so the division is rounded. nring 10 with bol 1 gives
@@ -366,7 +360,6 @@ LOOP1:
                 mstart = 500000000 * msun
 
                 For iring = 1 To nring
-                    maxmul = nring * bol
                     rrel = iring * bol / nring
                     mm(iring) = 1 * mstart - mstart * Math.Exp(-rrel * 10)
                     trailing = nring / (4 * bol)
@@ -529,7 +522,7 @@ LOOP1:
             ' j0 stays 1, so the corrections applied are always correct1.
             j0 = 1
             If nextc = 1 Then
-                mgal = 1.6E+9F / (G * msun * monda0)
+                mgal = 1.6E+9 / (G * msun * monda0)
                 acen = Math.Sqrt(G * mgal * msun * monda0 / (dist(1) * dist(1)))
                 vcentral = Math.Sqrt(acen * dist(1))
             End If
@@ -701,10 +694,8 @@ LOOP1:
             mess = ""
             valstr = Str(iring)
             FORMATY(mess, valstr, "###")
-            mess = mess
             valstr = Str(vvr(iring))
             FORMATY(mess, valstr, "#######.#")
-            mess = mess
             valstr = Str(vv(iring))
             FORMATY(mess, valstr, "#######.#")
             If iring > 0 Then
@@ -714,7 +705,6 @@ LOOP1:
                 valstr = Str(Int(mm(iring) * nstar * 1000 / (ddind * msun)) / 1000)
                 FORMATY(mess, valstr, "######.##")
             Else
-                mess = mess
                 valstr = Str(Int(mm(iring) * 1 / msun))
                 FORMATY(mess, valstr, "##############")
                 valstr = Str(Int(mm(iring) * 1000 / (ddind * msun)) / 1000)
@@ -904,8 +894,7 @@ LOOP1:
     ''' 0.
     ''' </summary>
     Public Sub DISPLAY(i, colourk, mybitmap)
-        Dim jtem1, jtemcolour, jtemx, jtemy
-        jtem1 = Int((i - 1) / nstar)
+        Dim jtemcolour, jtemx, jtemy
         jtemcolour = (colourk Mod wit) + 1
         If i = 0 Then jtemcolour = 0
 
@@ -999,14 +988,13 @@ CLOSE5:
     Public Sub FORMATY(ByRef [out] As String, inx As String, mask1 As String)
         ' appends string "inx" to string "out" based on mask text
         Dim text1 As String
-        Dim dd, m11, d1, l1, m1, l11, d11, d12, i
+        Dim dd, m11, d1, l1, l11, d11, d12, i
         Dim zeros As String
         Dim textin As String
         textin = inx
         Dim textmask As String
         ' Source of the front padding, so at most 20 spaces can be added.
         textmask = "                    "
-        m1 = Len(textmask)
         l1 = Len(mask1)
         m11 = l1 ' position dot mask text
         d11 = 0
@@ -1058,12 +1046,11 @@ CLOSE5:
     Public Sub FORMATX(inx As String, ByRef [out] As String, mask1 As String)
         ' string "inx" -> string "out" based on mask text
         Dim text1 As String
-        Dim dd, m11, d1, l1, m1, l11, d11, d12, i
+        Dim dd, m11, d1, l1, l11, d11, d12, i
         Dim textin As String
         textin = inx
         Dim textmask As String
         textmask = "                    "
-        m1 = Len(textmask)
         l1 = Len(mask1)
         m11 = l1
         d11 = 0
@@ -1244,7 +1231,6 @@ EIND1:
         icycle = 0
 
         Form2.Tcycle.Text = icycle
-        Dim grc As String = "Runge Kutta k1,k2,k3,k4 "
 EINDX:
         sdt = sdt + dt ' time in  y * nstep interval between calc screen
         amax = 0 : Locate(1, 1)
@@ -1594,17 +1580,11 @@ EINDX:
     ''' </summary>
     Public Sub Pset(ByVal x1, ByVal y1, ByVal kleur, ByVal mybitmap)
 
-        Dim myx, myy
-        myx = mybitmap.Width - x1
-        myy = mybitmap.Height - y1
-        myx = x1
-        myy = y1
-
-        If myx < mybitmap.Width - 2 And myy < mybitmap.Height - 2 And myx > 0 And myy > 0 Then
-            mybitmap.SetPixel(myx, myy, kleur)
-            mybitmap.SetPixel(myx + 1, myy, kleur)
-            mybitmap.SetPixel(myx, myy + 1, kleur)
-            mybitmap.SetPixel(myx + 1, myy + 1, kleur)
+        If x1 < mybitmap.Width - 2 And y1 < mybitmap.Height - 2 And x1 > 0 And y1 > 0 Then
+            mybitmap.SetPixel(x1, y1, kleur)
+            mybitmap.SetPixel(x1 + 1, y1, kleur)
+            mybitmap.SetPixel(x1, y1 + 1, kleur)
+            mybitmap.SetPixel(x1 + 1, y1 + 1, kleur)
         End If
 
     End Sub
