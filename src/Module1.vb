@@ -133,7 +133,7 @@ LOOP1:
         ' Integrator arrays stop at index 1000; the colour flags a total that can still get masses
         ' but cannot be simulated.
         If totstar <= 1000 Then
-            Form1.Ttotstar.ForeColor = QBcolor(0)
+            Form1.Ttotstar.ForeColor = QBcolor(zwart)
         Else
             Form1.Ttotstar.ForeColor = QBcolor(2)
             initc0 = 1
@@ -803,7 +803,7 @@ LOOP1:
         Form3Mesg(index, mess)
         index = index + 1
 
-        VBColor(7) : VBColor(wit)
+        VBColor(grijsc) : VBColor(wit)
         counstar = counstar + 1
 
         ' Simulation needs the velocity arrays, with a maximum index of 1000, and a nonzero total
@@ -862,7 +862,7 @@ LOOP1:
         Form2.Visible = False
         Application.DoEvents()
         Form2.Visible = True
-        VBColor(7)
+        VBColor(grijsc)
 
         'Position stars = solve equations
         Select Case methode
@@ -896,7 +896,7 @@ LOOP1:
     Public Sub DISPLAY(i, colourk, mybitmap)
         Dim jtemcolour, jtemx, jtemy
         jtemcolour = (colourk Mod wit) + 1
-        If i = 0 Then jtemcolour = 0
+        If i = 0 Then jtemcolour = zwart
 
         jtemx = (x0(i) - x0(0)) * mulx / dmax + centerx
         jtemy = centery - (y0(i) - y0(0)) * mulx / dmax
@@ -910,7 +910,7 @@ LOOP1:
         Dim strx, iring, nin, nxtin, strep, jring, istar
         Dim rad2y0, radsq, radx, vsq As Double
         Dim mess As String
-        VBColor(7)
+        VBColor(grijsc)
         Form1.Tsun.Text = Str(isun)
         ' Orbit angle of the sun ring in degrees: trev = nstep*dt, so after 250 of 1000 steps this
         ' shows 90.
