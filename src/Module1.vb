@@ -985,7 +985,7 @@ CLOSE5:
     ''' comma counts as a dot. Examples: " 1.5" with "###.####" gives "  1.5000", and " 12.7" with
     ''' "###" gives " 12", dropping the dot too.
     ''' </summary>
-    Public Sub FORMATY(ByRef [out] As String, inx As String, mask1 As String)
+    Public Sub FORMATY(ByRef out As String, inx As String, mask1 As String)
         ' appends string "inx" to string "out" based on mask text
         Dim text1 As String
         Dim dd, m11, d1, l1, l11, d11, d12, i
@@ -1022,7 +1022,7 @@ CLOSE5:
             l11 = Len(inx)
         End If
         If d12 = d11 Then
-            [out] = [out] + inx : Exit Sub
+            out = out + inx : Exit Sub
         End If
         If d12 < d11 Then
             ' An integer input gets a dot before the zero padding.
@@ -1030,11 +1030,11 @@ CLOSE5:
             dd = d11 - d12
             zeros = "00000000"
             text1 = Mid(zeros, 1, dd)
-            [out] = [out] + inx + text1
+            out = out + inx + text1
         Else
             dd = d12 - d11
             If d11 = 0 Then dd = dd + 1
-            [out] = [out] + Mid(inx, 1, l11 - dd)
+            out = out + Mid(inx, 1, l11 - dd)
         End If
     End Sub
 
@@ -1043,7 +1043,7 @@ CLOSE5:
     ''' own trailing characters, so masks should end in 0s. No dot is added when inx has none.
     ''' Example: " 5" with "####" gives "   5".
     ''' </summary>
-    Public Sub FORMATX(inx As String, ByRef [out] As String, mask1 As String)
+    Public Sub FORMATX(inx As String, ByRef out As String, mask1 As String)
         ' string "inx" -> string "out" based on mask text
         Dim text1 As String
         Dim dd, m11, d1, l1, l11, d11, d12, i
@@ -1078,16 +1078,16 @@ CLOSE5:
             l11 = Len(inx)
         End If
         If d12 = d11 Then
-            [out] = inx : Exit Sub
+            out = inx : Exit Sub
         End If
         If d12 < d11 Then
             dd = d11 - d12
             text1 = Mid(mask1, l1 + 1 - dd, dd)
-            [out] = inx + text1
+            out = inx + text1
         Else
             dd = d12 - d11
             If d11 = 0 Then dd = dd + 1
-            [out] = Mid(inx, 1, l11 - dd)
+            out = Mid(inx, 1, l11 - dd)
         End If
     End Sub
 
