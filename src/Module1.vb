@@ -907,8 +907,8 @@ LOOP1:
     Public Sub DISPLAY2()
         ' display extra info, Form3 screen
         Dim format1 As String
-        Dim strx, iring, nin, nxtin, strep, jring, istar
-        Dim rad2y0, radsq, radx, vsq As Double
+        Dim strx, jstar, nin, nxtin, strep, jring, istar
+        Dim radius, radsq, speed, vsq As Double
         Dim mess As String
         VBColor(grijsc)
         Form1.Tsun.Text = Str(isun)
@@ -928,28 +928,28 @@ LOOP1:
         strep = 3
         strx = 1
         If istart = 0 Then
-            iring = 0
-            radsq = x1(iring) * x1(iring) + y1(iring) * y1(iring)
-            rad2y0 = Math.Sqrt(radsq)
-            vsq = vx1(iring) * vx1(iring) + vy1(iring) * vy1(iring)
-            radx = Math.Sqrt(vsq)
+            jstar = 0
+            radsq = x1(jstar) * x1(jstar) + y1(jstar) * y1(jstar)
+            radius = Math.Sqrt(radsq)
+            vsq = vx1(jstar) * vx1(jstar) + vy1(jstar) * vy1(jstar)
+            speed = Math.Sqrt(vsq)
             mess = ""
             If trace = 1 Then
                 format1 = ""
-                trev1 = Str(iring)
+                trev1 = Str(jstar)
                 FORMATY(format1, trev1, "####")
                 format1 = format1 + " r "
-                trev1 = Str(rad2y0 / lightyear1)
+                trev1 = Str(radius / lightyear1)
                 FORMATY(format1, trev1, "########.######")
                 format1 = format1 + " v "
-                trev1 = Str(radx)
+                trev1 = Str(speed)
                 FORMATY(format1, trev1, "####.##")
             End If
-            format1 = Str(iring) : FORMATX(format1, format1, "####")
+            format1 = Str(jstar) : FORMATX(format1, format1, "####")
             mess = mess + format1
-            format1 = Str(rad2y0 / lightyear1) : FORMATX(format1, format1, "#######.0000000000")
+            format1 = Str(radius / lightyear1) : FORMATX(format1, format1, "#######.0000000000")
             mess = mess + format1
-            format1 = Str(radx) : FORMATX(format1, format1, "#####.000000000000")
+            format1 = Str(speed) : FORMATX(format1, format1, "#####.000000000000")
             mess = mess + format1
             Form3Mesg(strx, mess)
             strx = strx + 1
@@ -959,16 +959,16 @@ LOOP1:
         For jring = 1 To totstar Step nin
             For istar = 0 To nxtin - 1
                 strep = strep + 1
-                iring = jring + istar
-                radsq = x1(iring) * x1(iring) + y1(iring) * y1(iring)
-                rad2y0 = Math.Sqrt(radsq)
-                vsq = vx1(iring) * vx1(iring) + vy1(iring) * vy1(iring)
-                radx = Math.Sqrt(vsq)
+                jstar = jring + istar
+                radsq = x1(jstar) * x1(jstar) + y1(jstar) * y1(jstar)
+                radius = Math.Sqrt(radsq)
+                vsq = vx1(jstar) * vx1(jstar) + vy1(jstar) * vy1(jstar)
+                speed = Math.Sqrt(vsq)
                 If trace = 1 Then Locate(Int(strep), 1)
-                format1 = Str(iring) : FORMATX(format1, format1, "####") : mess = format1
-                format1 = Str(rad2y0 / lightyear1) : FORMATX(format1, format1, "#######.0000000000")
+                format1 = Str(jstar) : FORMATX(format1, format1, "####") : mess = format1
+                format1 = Str(radius / lightyear1) : FORMATX(format1, format1, "#######.0000000000")
                 mess = mess + format1
-                format1 = Str(radx) : FORMATX(format1, format1, "#####.000000000000")
+                format1 = Str(speed) : FORMATX(format1, format1, "#####.000000000000")
                 mess = mess + format1
 
                 Form3Mesg(strx, mess)
