@@ -62,7 +62,7 @@ Module Module1
         ' The trailing As applies to every name in the list, so all of these are Double. The three
         ' Dim lists above have no As and hold Object.
         Dim acc, alphaj, alphai, acen, j0, correct1, correct2, ax0, ay0, rsun As Double
-        Dim s1, s2, error1, error0, error3, sumx, sumy, bh, bh0, bh1, pi As Double
+        Dim s1, s2, error1, error0, error3, sumx, sumy, bh, mstandard, mextended, pi As Double
         Dim dist2, distance, sumax, sumay, vrel, strx, rrel, stry, lyear, mstart As Double
         Dim bol, bolin, initc0, nstepin, trailing, istar, jterm, bhin, methode, methin As Integer
         Dim jstar, j1, j2, nstep, counstar, nringin, nstarin, nextc, cur As Integer
@@ -480,14 +480,14 @@ LOOP1:
 
         End If
 
-        bh1 = mm(0)
+        mextended = mm(0)
 
         For iring = 1 To nring
-            bh1 = bh1 + nstar * mm(iring)
+            mextended = mextended + nstar * mm(iring)
             ' The standard disc is the original 60000 ly radius; the extra 1 ly allows for
             ' rounding in the km-to-ly round trip.
             If (dist(iring) / lightyear1) <= 60001 Then
-                bh0 = bh1 ' bh0 mass standard disc
+                mstandard = mextended
             End If
         Next iring
 
@@ -665,12 +665,12 @@ LOOP1:
         End If
 
         ' calculate mass distribution symmetrical extended disc
-        bh1 = mm(0)
+        mextended = mm(0)
 
         For iring = 1 To nring
-            bh1 = bh1 + nstar * mm(iring)
+            mextended = mextended + nstar * mm(iring)
             If (dist(iring) / lightyear1) <= 60001 Then
-                bh0 = bh1 ' bh0 mass standard disc
+                mstandard = mextended
             End If
         Next iring
 
@@ -735,19 +735,19 @@ LOOP1:
         index = index + 1
 
         mess = "m standard disc in m0"
-        valstr = Str(bh0 / msun)
+        valstr = Str(mstandard / msun)
         FORMATY(mess, valstr, "#############")
         mess = mess + "       in 10^10 * m0"
-        mess4 = Str(bh0 / msun / powerten)
+        mess4 = Str(mstandard / msun / powerten)
         FORMATY(mess, mess4, "###.000")
         Form3Mesg(index, mess)
 
         index = index + 1
         mess = "m extended disc in m0"
-        valstr = Str(bh1 / msun)
+        valstr = Str(mextended / msun)
         FORMATY(mess, valstr, "#############")
         mess = mess + "       in 10^10 * m0"
-        mess4 = Str(bh1 / msun / powerten)
+        mess4 = Str(mextended / msun / powerten)
         FORMATY(mess, mess4, "###.000")
         Form3Mesg(index, mess)
 
@@ -813,8 +813,8 @@ LOOP1:
             text1 = "Too many Stars for simulation (max 1000)" + mess2
             Form1.LMesg1.Text = text1
             Form1.Command_Start.Visible = False
-        ElseIf bh1 = 0 Then
-            mess2 = Str(bh1 / msun)
+        ElseIf mextended = 0 Then
+            mess2 = Str(mextended / msun)
             text1 = "Total mass Galaxy too low = " + mess2
             Form1.LMesg1.Text = text1
             Form1.Command_Start.Visible = False
