@@ -26,7 +26,7 @@ Module Module1
     ''' <summary>
     ''' mm holds the mass of one star of each ring, not of the whole ring; mm(0) is the centre body.
     ''' </summary>
-    Public mond, monda0, mondini, vv(50), vv2(50), mm(50), amax, temp
+    Public mond, monda0, mondini, vv(50), vv2(50), mm(50), amax, atarget
     Public z(50), angle0(50), v(50), corr(50)
     Public QBcolor(16) As System.Drawing.Color
     Public INKEY As String
@@ -561,13 +561,13 @@ LOOP1:
                         Next istar
                     Next jring
                     ' Target centripetal acceleration v^2/r for this ring.
-                    temp = vvr(iring) * vvr(iring) / dist(iring)
+                    atarget = vvr(iring) * vvr(iring) / dist(iring)
                     acc = -Math.Sqrt(bh * G * monda0 / (dist(iring) * dist(iring)))
                     sumx = sumx + acc
                     ' Ratio of obtained to target inward pull; sumx is negative when the pull
                     ' points inward. A target of 0 (curve 6) leaves the mass as it is. After the
                     ' clamps below it always lies between 0.5 and 3.
-                    If temp <> 0 Then correct1 = -sumx / temp Else correct1 = 1
+                    If atarget <> 0 Then correct1 = -sumx / atarget Else correct1 = 1
                     If correct1 > 3 Then correct1 = 3
                     If correct1 < -1 Then correct1 = -1
                     If correct1 < 0.5 Then correct1 = 0.5
